@@ -153,8 +153,8 @@ Public Class Form1
 
         Dim regSoftware As Microsoft.Win32.RegistryKey
 
-        regSoftware = My.Computer.Registry.LocalMachine.OpenSubKey("Software")
-        regSFoo = regSoftware.OpenSubKey("DravoVik")
+        regSoftware = My.Computer.Registry.LocalMachine.CreateSubKey("Software")
+        regSFoo = regSoftware.CreateSubKey("DravoVik")
         Dim MyTmpStrArr() As String
         ' The executable's path is split on "\" so that its last part can be swapped for a cursor
         ' file name lying beside the executable. For example, C:\App\DravoVik.exe becomes
@@ -247,6 +247,8 @@ Public Class Form1
 
         LoadSettings()
         CurCursor = 0
+        ' bGround_Paint draws BulletBmp in bullet mode, where cAction starts.
+        BulletBmp = GetCurBullet()
         Me.Left = 0
         Me.Top = 0
         Me.Width = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
@@ -258,7 +260,8 @@ Public Class Form1
         ' The form starts hidden and out of the taskbar, and is reached through the tray icon or
         ' the hotkey.
         Me.ShowInTaskbar = False
-        Me.Hide()
+        ' The hide is queued, because the form is shown only after Load has run.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
 
     End Sub
 
@@ -1173,18 +1176,20 @@ Public Class Form1
 
 
         Dim MyTmpStrArr() As String
-        MyTmpStrArr = ProgramPath.Split("\")
+        MyTmpStrArr = ProgramPath.Split(Path.DirectorySeparatorChar)
 
         ReDim Preserve MyTmpStrArr(UBound(MyTmpStrArr) - 1)
         di = New DirectoryInfo(Strings.Join(MyTmpStrArr, "\"))
 
         fi = DravoVikPicFolder.GetFiles("Capture_*.png")
+        ' GetFiles gives no order here, so the names are sorted before the last one is read.
+        Array.Sort(fi, Function(a As FileInfo, b As FileInfo) String.CompareOrdinal(a.Name, b.Name))
 
         If fi.Length = 0 Then
             j = 0
         Else
 
-            ' The number comes from the last name GetFiles returns. That name must be digits
+            ' The number comes from the last name in that order. That name must be digits
             ' between "Capture_" and ".png", or CLng throws.
             j = CLng(Replace(Replace(fi(UBound(fi)).Name, "Capture_", ""), ".png", ""))
 
@@ -1195,7 +1200,10 @@ Public Class Form1
         ' Capture_0008.png. Values past 9999 simply grow longer.
         Dim myNum As String = "Capture_" & (j + 1).ToString.PadLeft(4, "0"c) & ".png"
 
-        myImg.Save(DravoVikPicFolder.FullName & "\" & myNum)
+        ' The file is written through System.IO, which maps the "\" in the path where needed.
+        Using myFile As FileStream = File.Create(DravoVikPicFolder.FullName & "\" & myNum)
+            myImg.Save(myFile, Imaging.ImageFormat.Png)
+        End Using
 
     End Sub
 
@@ -1212,6 +1220,86 @@ Public Class Form1
 
         UpdateBuffer()
         Me.Refresh()
+
+    End Sub
+    Public Sub BlackOut()
+
+        Dim g As Graphics
+        g = Graphics.FromImage(myBMP)
+        Dim mySB As New SolidBrush(Color.FromArgb(xblackOut))
+        ' Only the dragged rectangle is filled, in the blackout colour and its opacity.
+        g.FillRectangle(mySB, GetRectangle(mDownLoc.X, mDownLoc.Y, mUpLoc.X, mUpLoc.Y))
+        bGround.Image = myBMP
+
+        Me.Invalidate()
+
+        UpdateBuffer()
+        Me.Refresh()
+
+    End Sub
+
+    Public Sub CaptureScreen()
+
+        Dim area As Rectangle = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
+        ' This window and the menu that asked for the capture are let go first, so the copy holds
+        ' only what lies beneath them.
+        ContextMenuStrip1.Close()
+        Me.Hide()
+        Application.DoEvents()
+        Sleep(300)
+        originalBMP = New Bitmap(area.Width, area.Height)
+        Dim g As Graphics
+        g = Graphics.FromImage(originalBMP)
+        g.CopyFromScreen(area.Location, New Point(0, 0), area.Size)
+        g.Dispose()
+        Layer1 = New Bitmap(area.Width, area.Height)
+        ClearImage()
+        bGround.Visible = True
+
+    End Sub
+
+    Public Sub ClearImage()
+
+        myBMP = New Bitmap(originalBMP)
+        bGround.Image = myBMP
+        ' The zoom rectangle is the whole picture again, so S and Ctrl+C take all of it.
+        ZoomPt = New Point(0, 0)
+        ZoomWidth = myBMP.Width
+        ZoomHeight = myBMP.Height
+
+        Me.Invalidate()
+
+        UpdateBuffer()
+
+    End Sub
+
+    Public Sub ZoomRectangle()
+
+        Dim myRect As Rectangle = GetRectangle(mDownLoc.X, mDownLoc.Y, mUpLoc.X, mUpLoc.Y)
+        ' A click without a drag leaves the picture as it is.
+        If myRect.Width = 0 Or myRect.Height = 0 Then
+            Exit Sub
+        End If
+
+        ' The rectangle is enlarged as far as the picture allows, keeping its proportions, and
+        ' centred. ZoomPt and the zoom size then give where it stands.
+        Dim scale As Double = Math.Min(myBMP.Width / myRect.Width, myBMP.Height / myRect.Height)
+        ZoomWidth = CInt(myRect.Width * scale)
+        ZoomHeight = CInt(myRect.Height * scale)
+        ZoomPt = New Point((myBMP.Width - ZoomWidth) \ 2, (myBMP.Height - ZoomHeight) \ 2)
+
+        Dim zoomBMP As New Bitmap(myBMP.Width, myBMP.Height)
+        Dim g As Graphics
+        g = Graphics.FromImage(zoomBMP)
+        g.Clear(Me.BackColor)
+        g.DrawImage(myBMP, New Rectangle(ZoomPt.X, ZoomPt.Y, ZoomWidth, ZoomHeight), myRect, GraphicsUnit.Pixel)
+        g.Dispose()
+        myBMP = zoomBMP
+        bGround.Image = myBMP
+
+        Me.Invalidate()
+
+        UpdateBuffer()
 
     End Sub
     Public Sub SetCursor()
