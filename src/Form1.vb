@@ -118,12 +118,11 @@ Public Class Form1
     End Sub
     Public Sub RestoreAndActivate()
 
-        ' The form is resized to the primary screen's working area on every activation. A changed
-        ' resolution is therefore picked up without a restart.
+        ' The form's inside is sized to the primary screen's working area on every activation. A
+        ' changed resolution is therefore picked up without a restart.
         Me.Left = 0
         Me.Top = 0
-        Me.Width = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
-        Me.Height = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height
+        Me.ClientSize = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Size
 
         ' Showing and restoring happen only when needed, so an already visible window is not
         ' re-shown before it is brought to the front.
