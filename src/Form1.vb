@@ -259,7 +259,9 @@ Public Class Form1
         ' The form starts hidden and out of the taskbar, and is reached through the tray icon or
         ' the hotkey.
         Me.ShowInTaskbar = False
-        ' The hide is queued, because the form is shown only after Load has run.
+        ' The hide is queued, because the form is shown only after Load has run. It is hidden in
+        ' the normal state: a minimized window is restored when a closing dialog activates it.
+        Me.WindowState = FormWindowState.Normal
         Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
 
     End Sub
@@ -1240,9 +1242,7 @@ Public Class Form1
     Public Sub CaptureScreen()
 
         Dim area As Rectangle = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
-        ' This window and the menu that asked for the capture are let go first, so the copy holds
-        ' only what lies beneath them.
-        ContextMenuStrip1.Close()
+        ' This window is hidden first, so the copy holds only what lies beneath it.
         Me.Hide()
         Application.DoEvents()
         Sleep(300)
@@ -1766,6 +1766,12 @@ Public Class Form1
 
     End Sub
 
+    Private Sub ContextMenuStrip1_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ContextMenuStrip1.ItemClicked
+        ' The tray menu is closed before the item's work, as on Windows. Mono would leave it open
+        ' in a capture and under a dialog, whose activation then fails inside the menu.
+        ContextMenuStrip1.Close()
+    End Sub
+
     Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
 
     End Sub
@@ -2009,7 +2015,7 @@ Public Class Form1
         If result = Windows.Forms.DialogResult.Yes Then
             ' Turning the hotkey off takes effect at once. Turning it on waits for a restart,
             ' because DoHotKey runs only at load.
-            If GetRegValue("Use_HK", "False") = False Then
+            If GetRegValue("USE_HK", "False") = False Then
 
 
                 HotKeys.Clear()

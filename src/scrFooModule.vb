@@ -22,8 +22,8 @@ Module scrFooModule
         Point
     End Enum
 
-    Private Const MainKey As String = "HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik"
-    Private Const DefaultsKey As String = MainKey & "\Defaults"
+    Friend Const MainKey As String = "HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik"
+    Friend Const DefaultsKey As String = MainKey & "\Defaults"
 
     Public UseTopMost As Boolean
     Public BuildForEval As Boolean
@@ -82,7 +82,8 @@ Module scrFooModule
     Public xwhiteOut As Integer
     Public xblackOut As Integer
 
-    Private Function ReadValue(ByVal keyName As String, ByVal name As String, ByVal defaultValue As Object) As Object
+    ''' <summary>A registry value, or the default where the value or its key is missing.</summary>
+    Friend Function ReadValue(ByVal keyName As String, ByVal name As String, ByVal defaultValue As Object) As Object
         Dim value As Object = My.Computer.Registry.GetValue(keyName, name, defaultValue)
         If value Is Nothing Then
             Return defaultValue
@@ -109,12 +110,13 @@ Module scrFooModule
             CursorPaths(i) = ReadValue(DefaultsKey, "Bullet" & number, "")
             Slides(i) = ReadValue(DefaultsKey, "Slide" & number, "")
             SoundPaths(i) = ReadValue(DefaultsKey, "Blurb" & number, "")
+            ' A blank or missing file empties the slot. So does one that can't load, which SetSound
+            ' reported when it was chosen.
             soundBuffers(i) = Nothing
             If SoundPaths(i) <> "" AndAlso System.IO.File.Exists(SoundPaths(i)) Then
                 Try
                     soundBuffers(i) = New Microsoft.DirectX.DirectSound.SecondaryBuffer(SoundPaths(i), _dev)
                 Catch
-                    MsgBox("Sound " & SoundPaths(i) & " not able to load.", , "DravoVik")
                 End Try
             End If
         Next
