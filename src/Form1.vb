@@ -2241,6 +2241,11 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
-        System.Diagnostics.Process.Start("http://www.product-site.example")
+        ' Mono here hands no URL to a browser itself, so xdg-open is asked directly off Windows.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", "http://www.product-site.example")
+        Else
+            System.Diagnostics.Process.Start("http://www.product-site.example")
+        End If
     End Sub
 End Class
