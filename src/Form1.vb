@@ -1610,6 +1610,8 @@ Public Class Form1
         Select Case e.Button
             Case Windows.Forms.MouseButtons.None
                 mMoveLoc = e.Location
+                ' The bullet preview follows the mouse.
+                bGround.Invalidate()
 
                 Select Case cAction
 
@@ -2220,9 +2222,11 @@ Public Class Form1
         End Try
 
         ' Invalidating inside Paint queues another paint, so the box redraws continuously while
-        ' shown. The Shift-snapped bullet preview therefore follows the key even without mouse
-        ' movement.
-        bGround.Invalidate()
+        ' Shift is held. The Shift-snapped bullet preview therefore follows the key even without
+        ' mouse movement. Only then: a redraw that never ends leaves Mono no turn to paint a menu.
+        If My.Computer.Keyboard.ShiftKeyDown Then
+            bGround.Invalidate()
+        End If
 
     End Sub
 
