@@ -201,6 +201,8 @@ Public Class Form1
                 GetSerialNum()
                 ' End stops the process at once, so FormClosed and its hotkey cleanup do not run.
                 If VerifySerialNumber() = False Then
+                    ' Take the icon out of the tray first, so no finalizer has to do it after the end.
+                    NotifyIcon1.Visible = False
                     End
                 End If
 
@@ -1395,6 +1397,8 @@ Public Class Form1
     Private Sub Form1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         HandleKeyPress(e)
+        ' Paint draws what some keys pick (a slide, the bullet preview), so repaint at once.
+        bGround.Invalidate()
     End Sub
 
     Private Sub LineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LineToolStripMenuItem.Click
@@ -1440,6 +1444,8 @@ Public Class Form1
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        ' Take the icon out of the tray first, so no finalizer has to do it after the end.
+        NotifyIcon1.Visible = False
         System.Windows.Forms.Application.Exit()
     End Sub
     ''' <summary>

@@ -234,8 +234,11 @@ Public Class Form1Tests
             image.Save(slide, Imaging.ImageFormat.Png)
         End Using
         Using program As Form1 = StartAndCapture("\Defaults", "Slide01", slide)
+            Dim repaints As Integer = 0
+            AddHandler program.bGround.Invalidated, Sub() repaints += 1
             Press(program, "p1")
             Assert.Equal(New Size(40, 30), pointScreen.Size)
+            Assert.Equal(2, repaints)
             AssertColor(Color.Blue, Paint(program).GetPixel(program.bGround.Width \ 2, program.bGround.Height \ 2))
             Press(program, "c")
             Assert.Equal(currentAction.Bullet, cAction)
@@ -269,6 +272,15 @@ Public Class Form1Tests
                 My.Computer.Registry.SetValue(MainKey, "SerialNumber", serial)
                 Assert.False(program.VerifySerialNumber())
             Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExitTakesTheIconOutOfTheTrayAndCloses()
+        Using program As Form1 = StartProgram()
+            program.ExitToolStripMenuItem.PerformClick()
+            Assert.False(program.NotifyIcon1.Visible)
+            Assert.True(program.IsDisposed)
         End Using
     End Sub
 

@@ -28,10 +28,7 @@ Friend Module Harness
         Return program
     End Function
 
-    ''' <summary>
-    ''' Starts the program and captures the screen through the tray menu. Once the picture shows,
-    ''' each paint queues the next, so no test waits for the events to run out.
-    ''' </summary>
+    ''' <summary>Starts the program and captures the screen through the tray menu.</summary>
     Friend Function StartAndCapture(ParamArray values() As String) As Form1
         Dim program As Form1 = StartProgram(values)
         program.CaptureToolStripMenuItem.PerformClick()
@@ -68,7 +65,7 @@ Friend Module Harness
 
     Friend Sub Press(ByVal program As Form1, ByVal keys As String)
         For Each key As Char In keys
-            program.HandleKeyPress(New KeyPressEventArgs(key))
+            Raise(program, "OnKeyPress", New KeyPressEventArgs(key))
         Next
     End Sub
 
