@@ -76,15 +76,18 @@ Public Class Form1
                 Throw New System.Exception("Unable to generate unique hotkey ID. " _
                 & "Error code: " & System.Runtime.InteropServices.Marshal.GetLastWin32Error.ToString)
             End If
+            ' The atom is the hotkey's id, so UnregisterGlobalHotKey can release both.
+            hotkeyID = atomID
             Dim result As Int16
             ' Map specified hotkey to ID
-            result = RegisterHotKey(MainFormHandle, hotkeyID.ToInt32, CInt(modifiers), hotkey) = 0
+            result = RegisterHotKey(MainFormHandle, hotkeyID.ToInt32, CInt(modifiers), hotkey)
             If (result = 0) Then _
                 Throw New System.Exception("Unable to register hotkey. " _
                 & "Error code: " & System.Runtime.InteropServices.Marshal.GetLastWin32Error.ToString)
         Catch ex As Exception
-            ' Cleanup, since something went wrong
+            ' Cleanup, since something went wrong, then the caller learns of it.
             UnregisterGlobalHotKey()
+            Throw
         End Try
 
     End Sub
@@ -374,7 +377,9 @@ Public Class Form1
                     tmpBmp = New Bitmap(bGround.Image)
                     tmpRect = New Rectangle(ZoomPt.X, ZoomPt.Y, ZoomWidth, ZoomHeight)
 
+                    Dim fullBmp As Bitmap = tmpBmp
                     tmpBmp = tmpBmp.Clone(tmpRect, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+                    fullBmp.Dispose()
                     System.Windows.Forms.Clipboard.SetImage(tmpBmp)
 
                 End If
@@ -460,8 +465,7 @@ Public Class Form1
 
         End If
         ' Buffers larger than 8,000,000 bytes are not played. Clip 10 plays instead, and also
-        ' plays when Play fails, so index 10 has to hold a buffer whenever either fallback can
-        ' happen.
+        ' plays when Play fails, where index 10 holds a buffer; an empty one is skipped as above.
         If soundBuffers(BuffID).Caps.BufferBytes <= 8000000 Then
 
             soundBuffers(BuffID).SetCurrentPosition(1)
@@ -470,10 +474,10 @@ Public Class Form1
                 soundBuffers(BuffID).Play(0, 0)
             Catch
 
-                soundBuffers(10).Play(0, 0)
+                If soundBuffers(10) IsNot Nothing Then soundBuffers(10).Play(0, 0)
             End Try
         Else
-            soundBuffers(10).Play(0, 0)
+            If soundBuffers(10) IsNot Nothing Then soundBuffers(10).Play(0, 0)
         End If
     End Sub
 
@@ -505,6 +509,7 @@ Public Class Form1
         g.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
 
         g.DrawImageUnscaled(myBullet, New Point(BmpPt.X, BmpPt.Y))
+        g.Dispose()
 
         bGround.Image = myBMP
         UpdateBuffer()
@@ -536,6 +541,8 @@ Public Class Form1
         g.DrawEllipse(p, xCen - 15, yCen - 15, 30, 30)
         Dim sizef As SizeF = g.MeasureString(BulletNumber.ToString, New Font("Arial", 10, FontStyle.Regular), 2)
         g.DrawString(BulletNumber.ToString, New Font("Arial", 10, FontStyle.Regular), Brushes.Black, xCen - 10, yCen - 7)
+        g.Dispose()
+        p.Dispose()
         ' Numbering restarts at 1 only when N selects the tool again.
         BulletNumber = BulletNumber + 1
         UpdateBuffer()
@@ -571,6 +578,8 @@ Public Class Form1
 
         ' X stays at the mouse-down point, so only the vertical drag distance matters.
         g.DrawLine(myPen, mDownLoc.X, mDownLoc.Y, mDownLoc.X, mUpLoc.Y)
+        g.Dispose()
+        myPen.Dispose()
 
 
         bGround.Image = myBMP
@@ -590,6 +599,8 @@ Public Class Form1
 
         ' Y stays at the mouse-down point, so only the horizontal drag distance matters.
         g.DrawLine(myPen, mDownLoc.X, mDownLoc.Y, mUpLoc.X, mDownLoc.Y)
+        g.Dispose()
+        myPen.Dispose()
 
 
         bGround.Image = myBMP
@@ -608,6 +619,8 @@ Public Class Form1
 
 
         g.DrawLine(myPen, mDownLoc.X, mDownLoc.Y, mUpLoc.X, mUpLoc.Y)
+        g.Dispose()
+        myPen.Dispose()
 
 
         bGround.Image = myBMP
@@ -652,6 +665,8 @@ Public Class Form1
         ' The head is one polyline through point 0, the tip and point 2, so it is drawn as a
         ' single stroke.
         g.DrawLines(myPen, myPoints)
+        g.Dispose()
+        myPen.Dispose()
 
         bGround.Image = myBMP
         Me.Invalidate()
@@ -669,6 +684,8 @@ Public Class Form1
         ' The highlight spans the full width of originalBMP at the mouse-up height, whatever the
         ' drag's horizontal extent.
         g.DrawLine(myPen, 0, mUpLoc.Y, originalBMP.Width, mUpLoc.Y)
+        g.Dispose()
+        myPen.Dispose()
 
 
         bGround.Image = myBMP
@@ -697,6 +714,8 @@ Public Class Form1
         x1 = IIf(mDownLoc.X < mUpLoc.X, mDownLoc.X, mUpLoc.X)
         y1 = IIf(mDownLoc.Y < mUpLoc.Y, mDownLoc.Y, mUpLoc.Y)
         g.DrawRectangle(myPen, x1, y1, Math.Abs(mDownLoc.X - mUpLoc.X), Math.Abs(mDownLoc.Y - mUpLoc.Y))
+        g.Dispose()
+        myPen.Dispose()
 
         bGround.Image = myBMP
         Me.Invalidate()
@@ -727,6 +746,8 @@ Public Class Form1
         myBrush = Brushes.Green
         g.FillRectangle(myBrush, x1, y1, Math.Abs(mDownLoc.X - mUpLoc.X), Math.Abs(mDownLoc.Y - mUpLoc.Y))
         g.DrawRectangle(myPen, x1, y1, Math.Abs(mDownLoc.X - mUpLoc.X), Math.Abs(mDownLoc.Y - mUpLoc.Y))
+        g.Dispose()
+        myPen.Dispose()
 
         bGround.Image = myBMP
         Me.Invalidate()
@@ -1173,7 +1194,9 @@ Public Class Form1
         myImg = New Bitmap(bGround.Image)
         ' Only the zoom rectangle is saved, as 24-bit RGB. Clone throws if the rectangle does not
         ' lie inside the image.
+        Dim fullImg As Bitmap = myImg
         myImg = myImg.Clone(New Rectangle(ZoomPt.X, ZoomPt.Y, ZoomWidth, ZoomHeight), Imaging.PixelFormat.Format24bppRgb)
+        fullImg.Dispose()
         Dim ProgramPath As String
         ProgramPath = Application.ExecutablePath
 
@@ -1185,8 +1208,10 @@ Public Class Form1
         di = New DirectoryInfo(Strings.Join(MyTmpStrArr, "\"))
 
         fi = DravoVikPicFolder.GetFiles("Capture_*.png")
-        ' GetFiles gives no order here, so the names are sorted before the last one is read.
-        Array.Sort(fi, Function(a As FileInfo, b As FileInfo) String.CompareOrdinal(a.Name, b.Name))
+        ' GetFiles gives no order here, so the names are sorted by their number (names with the
+        ' same number by ordinal) before the last one is read. For example, Capture_10000.png comes
+        ' after Capture_9999.png.
+        Array.Sort(fi, Function(a As FileInfo, b As FileInfo) If(Val(Replace(a.Name, "Capture_", "")) = Val(Replace(b.Name, "Capture_", "")), String.CompareOrdinal(a.Name, b.Name), Val(Replace(a.Name, "Capture_", "")).CompareTo(Val(Replace(b.Name, "Capture_", "")))))
 
         If fi.Length = 0 Then
             j = 0
@@ -1207,6 +1232,7 @@ Public Class Form1
         Using myFile As FileStream = File.Create(DravoVikPicFolder.FullName & "\" & myNum)
             myImg.Save(myFile, Imaging.ImageFormat.Png)
         End Using
+        myImg.Dispose()
 
     End Sub
 
@@ -1217,6 +1243,8 @@ Public Class Form1
         Dim mySB As New SolidBrush(Color.FromArgb(xwhiteOut))
         ' The whole bitmap is filled, and the result goes into history like any other edit.
         g.FillRectangle(mySB, 0, 0, myBMP.Width, myBMP.Height)
+        g.Dispose()
+        mySB.Dispose()
         bGround.Image = myBMP
 
         Me.Invalidate()
@@ -1232,6 +1260,8 @@ Public Class Form1
         Dim mySB As New SolidBrush(Color.FromArgb(xblackOut))
         ' Only the dragged rectangle is filled, in the blackout colour and its opacity.
         g.FillRectangle(mySB, GetRectangle(mDownLoc.X, mDownLoc.Y, mUpLoc.X, mUpLoc.Y))
+        g.Dispose()
+        mySB.Dispose()
         bGround.Image = myBMP
 
         Me.Invalidate()
@@ -1346,9 +1376,12 @@ Public Class Form1
         Catch
 
         End Try
+        Dim oldCursor As System.Windows.Forms.Cursor = myCursor2
         myCursor2 = New System.Windows.Forms.Cursor(tmpBmp.GetHicon)
         Me.Cursor = myCursor2
         bGround.Cursor = myCursor2
+        ' The previous bullet's cursor is shown nowhere now, so it releases its icon handle.
+        If oldCursor IsNot Nothing Then oldCursor.Dispose()
 
     End Sub
     Public Function GetCurBullet() As Bitmap
@@ -1623,6 +1656,7 @@ Public Class Form1
 
                     Case currentAction.Highlight
                         myG = Graphics.FromImage(Layer1)
+                        myG.Dispose()
 
                     Case currentAction.Point, currentAction.Bullet
                         If OrthoMode = True Then
@@ -1971,11 +2005,12 @@ Public Class Form1
 
 
         Dim MyClrDlg As New ColorDialog
-        MyClrDlg.ShowDialog()
         ' The colour is stored as a signed ARGB integer, which the drawing methods read back with
-        ' Color.FromArgb.
-        RecColor = MyClrDlg.Color.ToArgb
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik\Defaults", "RectangleColor", RecColor)
+        ' Color.FromArgb. Cancel keeps the colour as it was.
+        If MyClrDlg.ShowDialog() = DialogResult.OK Then
+            RecColor = MyClrDlg.Color.ToArgb
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik\Defaults", "RectangleColor", RecColor)
+        End If
         cAction = currentAction.Rectangle
 
         Me.Focus()
@@ -1984,9 +2019,10 @@ Public Class Form1
 
     Private Sub LineToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim MyClrDlg As New ColorDialog
-        MyClrDlg.ShowDialog()
-        LineColor = MyClrDlg.Color.ToArgb
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik\Defaults", "LineColor", LineColor)
+        If MyClrDlg.ShowDialog() = DialogResult.OK Then
+            LineColor = MyClrDlg.Color.ToArgb
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik\Defaults", "LineColor", LineColor)
+        End If
         cAction = currentAction.Line
 
         Me.Focus()
@@ -1994,9 +2030,10 @@ Public Class Form1
 
     Private Sub HorizontalLineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim MyClrDlg As New ColorDialog
-        MyClrDlg.ShowDialog()
-        HLineColor = MyClrDlg.Color.ToArgb
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik\Defaults", "HLineColor", HLineColor)
+        If MyClrDlg.ShowDialog() = DialogResult.OK Then
+            HLineColor = MyClrDlg.Color.ToArgb
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik\Defaults", "HLineColor", HLineColor)
+        End If
         cAction = currentAction.HorizontalLine
 
         Me.Focus()
@@ -2004,9 +2041,10 @@ Public Class Form1
 
     Private Sub VerticalLineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim MyClrDlg As New ColorDialog
-        MyClrDlg.ShowDialog()
-        VLineColor = MyClrDlg.Color.ToArgb
-        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik\Defaults", "VLineColor", VLineColor)
+        If MyClrDlg.ShowDialog() = DialogResult.OK Then
+            VLineColor = MyClrDlg.Color.ToArgb
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\DravoVik\Defaults", "VLineColor", VLineColor)
+        End If
         cAction = currentAction.VerticalLine
 
         Me.Focus()
@@ -2098,6 +2136,7 @@ Public Class Form1
 
 
                             g.DrawLine(myPen, 0, mMoveLoc.Y, originalBMP.Width, mMoveLoc.Y)
+                            myPen.Dispose()
 
                         Case currentAction.Blackout, currentAction.Zoom
                             Dim myColor As Color = Color.Black
@@ -2108,6 +2147,7 @@ Public Class Form1
 
 
                             g.DrawRectangle(myPen, ULx, ULy, LRx - ULx, LRy - ULy)
+                            myPen.Dispose()
                         Case currentAction.Rectangle
 
                             Dim myColor As Color = Color.FromArgb(RecColor)
@@ -2115,6 +2155,7 @@ Public Class Form1
                             myPen = New Pen(myColor, LineWeight)
 
                             g.DrawRectangle(myPen, ULx, ULy, LRx - ULx, LRy - ULy)
+                            myPen.Dispose()
 
                         Case currentAction.FilledRectangle
 
@@ -2127,11 +2168,13 @@ Public Class Form1
                             ' The filled-rectangle preview draws only the outline. The fill
                             ' appears on mouse-up.
                             g.DrawRectangle(myPen, ULx, ULy, LRx - ULx, LRy - ULy)
+                            myPen.Dispose()
                         Case currentAction.Line
                             Dim myColor As Color = Color.FromArgb(LineColor)
                             Dim myPen As Pen
                             myPen = New Pen(myColor, LineWeight)
                             g.DrawLine(myPen, mDownLoc.X, mDownLoc.Y, mMoveLoc.X, mMoveLoc.Y)
+                            myPen.Dispose()
 
                         Case currentAction.Arrow
                             Dim myColor As Color = Color.FromArgb(LineColor)
@@ -2162,6 +2205,7 @@ Public Class Form1
                             myPoints(2).Y = myPoint.Y
 
                             g.DrawLines(myPen, myPoints)
+                            myPen.Dispose()
 
                         Case currentAction.HorizontalLine
 
@@ -2170,6 +2214,7 @@ Public Class Form1
                             myPen = New Pen(myColor, LineWeight)
 
                             g.DrawLine(myPen, ULx, mDownLoc.Y, LRx, mDownLoc.Y)
+                            myPen.Dispose()
 
                         Case currentAction.VerticalLine
 
@@ -2178,6 +2223,7 @@ Public Class Form1
                             myPen = New Pen(myColor, LineWeight)
 
                             g.DrawLine(myPen, mDownLoc.X, ULy, mDownLoc.X, LRy)
+                            myPen.Dispose()
 
                         Case currentAction.Save
 

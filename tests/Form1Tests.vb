@@ -218,12 +218,15 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub PlaySoundPlaysASetClipAndSkipsAnEmptySlot()
+    Public Sub PlaySoundPlaysASetClipAndSkipsAnEmptySlotAndAnOverlongClip()
         Dim wav As String = MakeWav(2000)
-        Using program As Form1 = StartProgram("\Defaults", "Blurb01", wav)
+        Dim overlong As String = MakeWav(8000001)
+        Using program As Form1 = StartProgram("\Defaults", "Blurb01", wav, "\Defaults", "Blurb03", overlong)
             Assert.Contains(wav & " (2000 bytes", Output(Sub() program.PlaySound(0)))
             Assert.Equal("", Output(Sub() program.PlaySound(1)))
+            Assert.Equal("", Output(Sub() program.PlaySound(2)))
         End Using
+        File.Delete(overlong)
     End Sub
 
     <Fact>
