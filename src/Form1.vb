@@ -1211,7 +1211,10 @@ Public Class Form1
         ' GetFiles gives no order here, so the names are sorted by their number (names with the
         ' same number by ordinal) before the last one is read. For example, Capture_10000.png comes
         ' after Capture_9999.png.
-        Array.Sort(fi, Function(a As FileInfo, b As FileInfo) If(Val(Replace(a.Name, "Capture_", "")) = Val(Replace(b.Name, "Capture_", "")), String.CompareOrdinal(a.Name, b.Name), Val(Replace(a.Name, "Capture_", "")).CompareTo(Val(Replace(b.Name, "Capture_", "")))))
+        Array.Sort(fi, Function(a As FileInfo, b As FileInfo)
+                           Dim byNumber As Integer = Val(Replace(a.Name, "Capture_", "")).CompareTo(Val(Replace(b.Name, "Capture_", "")))
+                           Return If(byNumber <> 0, byNumber, String.CompareOrdinal(a.Name, b.Name))
+                       End Function)
 
         If fi.Length = 0 Then
             j = 0
