@@ -26,24 +26,24 @@ Partial Class Form1
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.CaptureToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.HideToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.LineWeightToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.SettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.EnterSerialNumber = New System.Windows.Forms.ToolStripMenuItem
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.SettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.MainMenuToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.BulletToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.LineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ArrowAToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.RectanglToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.RectangleRToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.FilledRectangleFToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.beginHighlighting = New System.Windows.Forms.ToolStripMenuItem
         Me.ZoomToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.EToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.WhileoutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.BlackoutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.WhiteoutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuSave = New System.Windows.Forms.ToolStripMenuItem
         Me.ClearToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.bGround = New System.Windows.Forms.PictureBox
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.WebsiteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ContextMenuStrip1.SuspendLayout()
         Me.ContextMenuStrip2.SuspendLayout()
         CType(Me.bGround, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -58,7 +58,7 @@ Partial Class Form1
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitToolStripMenuItem, Me.CaptureToolStripMenuItem, Me.HideToolStripMenuItem, Me.LineWeightToolStripMenuItem, Me.EnterSerialNumber, Me.AboutToolStripMenuItem, Me.ToolStripMenuItem1})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitToolStripMenuItem, Me.CaptureToolStripMenuItem, Me.HideToolStripMenuItem, Me.SettingsToolStripMenuItem, Me.EnterSerialNumber, Me.AboutToolStripMenuItem, Me.WebsiteToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.ShowImageMargin = False
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(173, 180)
@@ -81,11 +81,11 @@ Partial Class Form1
         Me.HideToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
         Me.HideToolStripMenuItem.Text = "Hide (Q)"
         '
-        'LineWeightToolStripMenuItem
+        'SettingsToolStripMenuItem
         '
-        Me.LineWeightToolStripMenuItem.Name = "LineWeightToolStripMenuItem"
-        Me.LineWeightToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
-        Me.LineWeightToolStripMenuItem.Text = "Settings"
+        Me.SettingsToolStripMenuItem.Name = "SettingsToolStripMenuItem"
+        Me.SettingsToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
+        Me.SettingsToolStripMenuItem.Text = "Settings"
         '
         'EnterSerialNumber
         '
@@ -101,16 +101,16 @@ Partial Class Form1
         Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
         Me.AboutToolStripMenuItem.Text = "About"
         '
-        'SettingsToolStripMenuItem
+        'MainMenuToolStripMenuItem
         '
-        Me.SettingsToolStripMenuItem.DropDown = Me.ContextMenuStrip1
-        Me.SettingsToolStripMenuItem.Name = "SettingsToolStripMenuItem"
-        Me.SettingsToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.SettingsToolStripMenuItem.Text = "Main Menu"
+        Me.MainMenuToolStripMenuItem.DropDown = Me.ContextMenuStrip1
+        Me.MainMenuToolStripMenuItem.Name = "MainMenuToolStripMenuItem"
+        Me.MainMenuToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.MainMenuToolStripMenuItem.Text = "Main Menu"
         '
         'ContextMenuStrip2
         '
-        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BulletToolStripMenuItem, Me.LineToolStripMenuItem, Me.ArrowAToolStripMenuItem, Me.RectanglToolStripMenuItem, Me.FilledRectangleFToolStripMenuItem, Me.beginHighlighting, Me.ZoomToolStripMenuItem, Me.EToolStripMenuItem, Me.WhileoutToolStripMenuItem, Me.ToolStripMenuSave, Me.ClearToolStripMenuItem, Me.SettingsToolStripMenuItem})
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BulletToolStripMenuItem, Me.LineToolStripMenuItem, Me.ArrowAToolStripMenuItem, Me.RectangleRToolStripMenuItem, Me.FilledRectangleFToolStripMenuItem, Me.beginHighlighting, Me.ZoomToolStripMenuItem, Me.BlackoutToolStripMenuItem, Me.WhiteoutToolStripMenuItem, Me.ToolStripMenuSave, Me.ClearToolStripMenuItem, Me.MainMenuToolStripMenuItem})
         Me.ContextMenuStrip2.Name = "ContextMenuStrip2"
         Me.ContextMenuStrip2.ShowImageMargin = False
         Me.ContextMenuStrip2.Size = New System.Drawing.Size(153, 268)
@@ -133,11 +133,11 @@ Partial Class Form1
         Me.ArrowAToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.ArrowAToolStripMenuItem.Text = "Arrow (A)"
         '
-        'RectanglToolStripMenuItem
+        'RectangleRToolStripMenuItem
         '
-        Me.RectanglToolStripMenuItem.Name = "RectanglToolStripMenuItem"
-        Me.RectanglToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.RectanglToolStripMenuItem.Text = "Rectangle (R)"
+        Me.RectangleRToolStripMenuItem.Name = "RectangleRToolStripMenuItem"
+        Me.RectangleRToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.RectangleRToolStripMenuItem.Text = "Rectangle (R)"
         '
         'FilledRectangleFToolStripMenuItem
         '
@@ -157,17 +157,17 @@ Partial Class Form1
         Me.ZoomToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         Me.ZoomToolStripMenuItem.Text = "Zoom (Z)"
         '
-        'EToolStripMenuItem
+        'BlackoutToolStripMenuItem
         '
-        Me.EToolStripMenuItem.Name = "EToolStripMenuItem"
-        Me.EToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.EToolStripMenuItem.Text = "Blackout (B)"
+        Me.BlackoutToolStripMenuItem.Name = "BlackoutToolStripMenuItem"
+        Me.BlackoutToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.BlackoutToolStripMenuItem.Text = "Blackout (B)"
         '
-        'WhileoutToolStripMenuItem
+        'WhiteoutToolStripMenuItem
         '
-        Me.WhileoutToolStripMenuItem.Name = "WhileoutToolStripMenuItem"
-        Me.WhileoutToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.WhileoutToolStripMenuItem.Text = "Whiteout (W)"
+        Me.WhiteoutToolStripMenuItem.Name = "WhiteoutToolStripMenuItem"
+        Me.WhiteoutToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.WhiteoutToolStripMenuItem.Text = "Whiteout (W)"
         '
         'ToolStripMenuSave
         '
@@ -192,11 +192,11 @@ Partial Class Form1
         Me.bGround.TabStop = False
         Me.bGround.Visible = False
         '
-        'ToolStripMenuItem1
+        'WebsiteToolStripMenuItem
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(172, 22)
-        Me.ToolStripMenuItem1.Text = "DravoVik Website"
+        Me.WebsiteToolStripMenuItem.Name = "WebsiteToolStripMenuItem"
+        Me.WebsiteToolStripMenuItem.Size = New System.Drawing.Size(172, 22)
+        Me.WebsiteToolStripMenuItem.Text = "DravoVik Website"
         '
         'Form1
         '
@@ -234,20 +234,20 @@ Partial Class Form1
     Friend WithEvents HideToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BulletToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents RectanglToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RectangleRToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BlackoutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ClearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ZoomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents bGround As System.Windows.Forms.PictureBox
-    Friend WithEvents WhileoutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WhiteoutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents LineWeightToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EnterSerialNumber As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuSave As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents beginHighlighting As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ArrowAToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FilledRectangleFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WebsiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 End Class

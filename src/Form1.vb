@@ -1448,7 +1448,7 @@ Public Class Form1
         System.Windows.Forms.Application.Exit()
     End Sub
 
-    Private Sub RectanglToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RectanglToolStripMenuItem.Click
+    Private Sub RectangleRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RectangleRToolStripMenuItem.Click
         bGround.Cursor = myCursor
         cAction = currentAction.Rectangle
     End Sub
@@ -1473,7 +1473,7 @@ Public Class Form1
         bGround.Cursor = myCursor
     End Sub
 
-    Private Sub EToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EToolStripMenuItem.Click
+    Private Sub BlackoutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BlackoutToolStripMenuItem.Click
         bGround.Cursor = myCursor
         cAction = currentAction.Blackout
 
@@ -1801,7 +1801,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub WhileoutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WhileoutToolStripMenuItem.Click
+    Private Sub WhiteoutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WhiteoutToolStripMenuItem.Click
         WhiteOut()
     End Sub
 
@@ -2053,7 +2053,7 @@ Public Class Form1
         Me.Focus()
     End Sub
 
-    Private Sub LineWeightToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LineWeightToolStripMenuItem.Click
+    Private Sub SettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SettingsToolStripMenuItem.Click
 
         Dim result As DialogResult
 
@@ -2299,7 +2299,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
+    Private Sub WebsiteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WebsiteToolStripMenuItem.Click
         ' Mono here hands no URL to a browser itself, so xdg-open is asked directly off Windows.
         If Environment.OSVersion.Platform = PlatformID.Unix Then
             System.Diagnostics.Process.Start("xdg-open", "http://www.product-site.example")

@@ -261,7 +261,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub SettingsWithTheHotKeyOnKeepsTheRegisteredKey()
         Using program As Form1 = StartProgram("", "USE_HK", "True")
-            AnswerDialogs(AddressOf program.LineWeightToolStripMenuItem.PerformClick)
+            AnswerDialogs(AddressOf program.SettingsToolStripMenuItem.PerformClick)
             Assert.Single(program.HotKeys)
         End Using
     End Sub
