@@ -38,7 +38,7 @@ Partial Class DravoVikSettings
     Friend WithEvents cmbHotKey As System.Windows.Forms.ComboBox
     Friend WithEvents bOutOpacity As System.Windows.Forms.NumericUpDown
     Friend WithEvents wOutOpacity As System.Windows.Forms.NumericUpDown
-    Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbLineWeight As System.Windows.Forms.ComboBox
     Friend WithEvents highlight As System.Windows.Forms.Panel
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents Label11 As System.Windows.Forms.Label
@@ -48,15 +48,15 @@ Partial Class DravoVikSettings
     Friend WithEvents btnWatermark01 As System.Windows.Forms.Button
     Friend WithEvents txtWatermark01 As System.Windows.Forms.TextBox
     Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
-    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide10 As System.Windows.Forms.Button
     Friend WithEvents slide10 As System.Windows.Forms.TextBox
-    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide09 As System.Windows.Forms.Button
     Friend WithEvents slide09 As System.Windows.Forms.TextBox
-    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide08 As System.Windows.Forms.Button
     Friend WithEvents slide08 As System.Windows.Forms.TextBox
-    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide07 As System.Windows.Forms.Button
     Friend WithEvents slide07 As System.Windows.Forms.TextBox
-    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide06 As System.Windows.Forms.Button
     Friend WithEvents slide06 As System.Windows.Forms.TextBox
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
@@ -70,15 +70,15 @@ Partial Class DravoVikSettings
     Friend WithEvents sndFile10 As System.Windows.Forms.TextBox
     Friend WithEvents SetSnd10 As System.Windows.Forms.Button
     Friend WithEvents slide01 As System.Windows.Forms.TextBox
-    Friend WithEvents Button21 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide01 As System.Windows.Forms.Button
     Friend WithEvents slide02 As System.Windows.Forms.TextBox
-    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide02 As System.Windows.Forms.Button
     Friend WithEvents slide03 As System.Windows.Forms.TextBox
-    Friend WithEvents Button19 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide03 As System.Windows.Forms.Button
     Friend WithEvents slide04 As System.Windows.Forms.TextBox
-    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide04 As System.Windows.Forms.Button
     Friend WithEvents slide05 As System.Windows.Forms.TextBox
-    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents btnSlide05 As System.Windows.Forms.Button
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
 
@@ -146,7 +146,7 @@ Partial Class DravoVikSettings
         Me.highlight = New System.Windows.Forms.Panel
         Me.highlightOpacity = New System.Windows.Forms.NumericUpDown
         Me.Label11 = New System.Windows.Forms.Label
-        Me.ComboBox2 = New System.Windows.Forms.ComboBox
+        Me.cmbLineWeight = New System.Windows.Forms.ComboBox
         Me.lineOpacity = New System.Windows.Forms.NumericUpDown
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
         Me.chkUseHotKey = New System.Windows.Forms.CheckBox
@@ -157,25 +157,25 @@ Partial Class DravoVikSettings
         Me.txtWatermark01 = New System.Windows.Forms.TextBox
         Me.btnWatermark01 = New System.Windows.Forms.Button
         Me.slide01 = New System.Windows.Forms.TextBox
-        Me.Button21 = New System.Windows.Forms.Button
+        Me.btnSlide01 = New System.Windows.Forms.Button
         Me.slide02 = New System.Windows.Forms.TextBox
-        Me.Button20 = New System.Windows.Forms.Button
+        Me.btnSlide02 = New System.Windows.Forms.Button
         Me.slide03 = New System.Windows.Forms.TextBox
-        Me.Button19 = New System.Windows.Forms.Button
+        Me.btnSlide03 = New System.Windows.Forms.Button
         Me.slide04 = New System.Windows.Forms.TextBox
-        Me.Button18 = New System.Windows.Forms.Button
+        Me.btnSlide04 = New System.Windows.Forms.Button
         Me.slide05 = New System.Windows.Forms.TextBox
-        Me.Button17 = New System.Windows.Forms.Button
+        Me.btnSlide05 = New System.Windows.Forms.Button
         Me.slide06 = New System.Windows.Forms.TextBox
-        Me.Button16 = New System.Windows.Forms.Button
+        Me.btnSlide06 = New System.Windows.Forms.Button
         Me.slide07 = New System.Windows.Forms.TextBox
-        Me.Button15 = New System.Windows.Forms.Button
+        Me.btnSlide07 = New System.Windows.Forms.Button
         Me.slide08 = New System.Windows.Forms.TextBox
-        Me.Button14 = New System.Windows.Forms.Button
+        Me.btnSlide08 = New System.Windows.Forms.Button
         Me.slide09 = New System.Windows.Forms.TextBox
-        Me.Button13 = New System.Windows.Forms.Button
+        Me.btnSlide09 = New System.Windows.Forms.Button
         Me.slide10 = New System.Windows.Forms.TextBox
-        Me.Button12 = New System.Windows.Forms.Button
+        Me.btnSlide10 = New System.Windows.Forms.Button
         Me.btnOK = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
         Me.ToolTip2 = New System.Windows.Forms.ToolTip(Me.components)
@@ -248,7 +248,7 @@ Partial Class DravoVikSettings
         'TabPage2
         '
         Me.TabPage2.Controls.Add(Me.lineOpacity)
-        Me.TabPage2.Controls.Add(Me.ComboBox2)
+        Me.TabPage2.Controls.Add(Me.cmbLineWeight)
         Me.TabPage2.Controls.Add(Me.Label11)
         Me.TabPage2.Controls.Add(Me.highlightOpacity)
         Me.TabPage2.Controls.Add(Me.highlight)
@@ -292,25 +292,25 @@ Partial Class DravoVikSettings
         '
         'TabPage5
         '
-        Me.TabPage5.Controls.Add(Me.Button12)
+        Me.TabPage5.Controls.Add(Me.btnSlide10)
         Me.TabPage5.Controls.Add(Me.slide10)
-        Me.TabPage5.Controls.Add(Me.Button13)
+        Me.TabPage5.Controls.Add(Me.btnSlide09)
         Me.TabPage5.Controls.Add(Me.slide09)
-        Me.TabPage5.Controls.Add(Me.Button14)
+        Me.TabPage5.Controls.Add(Me.btnSlide08)
         Me.TabPage5.Controls.Add(Me.slide08)
-        Me.TabPage5.Controls.Add(Me.Button15)
+        Me.TabPage5.Controls.Add(Me.btnSlide07)
         Me.TabPage5.Controls.Add(Me.slide07)
-        Me.TabPage5.Controls.Add(Me.Button16)
+        Me.TabPage5.Controls.Add(Me.btnSlide06)
         Me.TabPage5.Controls.Add(Me.slide06)
-        Me.TabPage5.Controls.Add(Me.Button17)
+        Me.TabPage5.Controls.Add(Me.btnSlide05)
         Me.TabPage5.Controls.Add(Me.slide05)
-        Me.TabPage5.Controls.Add(Me.Button18)
+        Me.TabPage5.Controls.Add(Me.btnSlide04)
         Me.TabPage5.Controls.Add(Me.slide04)
-        Me.TabPage5.Controls.Add(Me.Button19)
+        Me.TabPage5.Controls.Add(Me.btnSlide03)
         Me.TabPage5.Controls.Add(Me.slide03)
-        Me.TabPage5.Controls.Add(Me.Button20)
+        Me.TabPage5.Controls.Add(Me.btnSlide02)
         Me.TabPage5.Controls.Add(Me.slide02)
-        Me.TabPage5.Controls.Add(Me.Button21)
+        Me.TabPage5.Controls.Add(Me.btnSlide01)
         Me.TabPage5.Controls.Add(Me.slide01)
         Me.TabPage5.Location = New System.Drawing.Point(4, 22)
         Me.TabPage5.Name = "TabPage5"
@@ -684,15 +684,15 @@ Partial Class DravoVikSettings
         Me.Label11.TabIndex = 45
         Me.Label11.Text = "Line weight, line opacity (%)"
         '
-        'ComboBox2
+        'cmbLineWeight
         '
-        Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBox2.FormattingEnabled = True
-        Me.ComboBox2.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10"})
-        Me.ComboBox2.Location = New System.Drawing.Point(220, 110)
-        Me.ComboBox2.Name = "ComboBox2"
-        Me.ComboBox2.Size = New System.Drawing.Size(50, 21)
-        Me.ComboBox2.TabIndex = 46
+        Me.cmbLineWeight.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbLineWeight.FormattingEnabled = True
+        Me.cmbLineWeight.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10"})
+        Me.cmbLineWeight.Location = New System.Drawing.Point(220, 110)
+        Me.cmbLineWeight.Name = "cmbLineWeight"
+        Me.cmbLineWeight.Size = New System.Drawing.Size(50, 21)
+        Me.cmbLineWeight.TabIndex = 46
         '
         'lineOpacity
         '
@@ -789,15 +789,15 @@ Partial Class DravoVikSettings
         Me.slide01.Size = New System.Drawing.Size(320, 20)
         Me.slide01.TabIndex = 56
         '
-        'Button21
+        'btnSlide01
         '
-        Me.Button21.Location = New System.Drawing.Point(334, 9)
-        Me.Button21.Name = "Button21"
-        Me.Button21.Size = New System.Drawing.Size(30, 22)
-        Me.Button21.TabIndex = 57
-        Me.Button21.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button21, "Choose slide 1 (key 1)")
-        Me.Button21.UseVisualStyleBackColor = True
+        Me.btnSlide01.Location = New System.Drawing.Point(334, 9)
+        Me.btnSlide01.Name = "btnSlide01"
+        Me.btnSlide01.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide01.TabIndex = 57
+        Me.btnSlide01.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide01, "Choose slide 1 (key 1)")
+        Me.btnSlide01.UseVisualStyleBackColor = True
         '
         'slide02
         '
@@ -806,15 +806,15 @@ Partial Class DravoVikSettings
         Me.slide02.Size = New System.Drawing.Size(320, 20)
         Me.slide02.TabIndex = 58
         '
-        'Button20
+        'btnSlide02
         '
-        Me.Button20.Location = New System.Drawing.Point(334, 37)
-        Me.Button20.Name = "Button20"
-        Me.Button20.Size = New System.Drawing.Size(30, 22)
-        Me.Button20.TabIndex = 59
-        Me.Button20.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button20, "Choose slide 2 (key 2)")
-        Me.Button20.UseVisualStyleBackColor = True
+        Me.btnSlide02.Location = New System.Drawing.Point(334, 37)
+        Me.btnSlide02.Name = "btnSlide02"
+        Me.btnSlide02.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide02.TabIndex = 59
+        Me.btnSlide02.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide02, "Choose slide 2 (key 2)")
+        Me.btnSlide02.UseVisualStyleBackColor = True
         '
         'slide03
         '
@@ -823,15 +823,15 @@ Partial Class DravoVikSettings
         Me.slide03.Size = New System.Drawing.Size(320, 20)
         Me.slide03.TabIndex = 60
         '
-        'Button19
+        'btnSlide03
         '
-        Me.Button19.Location = New System.Drawing.Point(334, 65)
-        Me.Button19.Name = "Button19"
-        Me.Button19.Size = New System.Drawing.Size(30, 22)
-        Me.Button19.TabIndex = 61
-        Me.Button19.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button19, "Choose slide 3 (key 3)")
-        Me.Button19.UseVisualStyleBackColor = True
+        Me.btnSlide03.Location = New System.Drawing.Point(334, 65)
+        Me.btnSlide03.Name = "btnSlide03"
+        Me.btnSlide03.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide03.TabIndex = 61
+        Me.btnSlide03.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide03, "Choose slide 3 (key 3)")
+        Me.btnSlide03.UseVisualStyleBackColor = True
         '
         'slide04
         '
@@ -840,15 +840,15 @@ Partial Class DravoVikSettings
         Me.slide04.Size = New System.Drawing.Size(320, 20)
         Me.slide04.TabIndex = 62
         '
-        'Button18
+        'btnSlide04
         '
-        Me.Button18.Location = New System.Drawing.Point(334, 93)
-        Me.Button18.Name = "Button18"
-        Me.Button18.Size = New System.Drawing.Size(30, 22)
-        Me.Button18.TabIndex = 63
-        Me.Button18.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button18, "Choose slide 4 (key 4)")
-        Me.Button18.UseVisualStyleBackColor = True
+        Me.btnSlide04.Location = New System.Drawing.Point(334, 93)
+        Me.btnSlide04.Name = "btnSlide04"
+        Me.btnSlide04.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide04.TabIndex = 63
+        Me.btnSlide04.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide04, "Choose slide 4 (key 4)")
+        Me.btnSlide04.UseVisualStyleBackColor = True
         '
         'slide05
         '
@@ -857,15 +857,15 @@ Partial Class DravoVikSettings
         Me.slide05.Size = New System.Drawing.Size(320, 20)
         Me.slide05.TabIndex = 64
         '
-        'Button17
+        'btnSlide05
         '
-        Me.Button17.Location = New System.Drawing.Point(334, 121)
-        Me.Button17.Name = "Button17"
-        Me.Button17.Size = New System.Drawing.Size(30, 22)
-        Me.Button17.TabIndex = 65
-        Me.Button17.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button17, "Choose slide 5 (key 5)")
-        Me.Button17.UseVisualStyleBackColor = True
+        Me.btnSlide05.Location = New System.Drawing.Point(334, 121)
+        Me.btnSlide05.Name = "btnSlide05"
+        Me.btnSlide05.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide05.TabIndex = 65
+        Me.btnSlide05.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide05, "Choose slide 5 (key 5)")
+        Me.btnSlide05.UseVisualStyleBackColor = True
         '
         'slide06
         '
@@ -874,15 +874,15 @@ Partial Class DravoVikSettings
         Me.slide06.Size = New System.Drawing.Size(320, 20)
         Me.slide06.TabIndex = 66
         '
-        'Button16
+        'btnSlide06
         '
-        Me.Button16.Location = New System.Drawing.Point(334, 149)
-        Me.Button16.Name = "Button16"
-        Me.Button16.Size = New System.Drawing.Size(30, 22)
-        Me.Button16.TabIndex = 67
-        Me.Button16.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button16, "Choose slide 6 (key 6)")
-        Me.Button16.UseVisualStyleBackColor = True
+        Me.btnSlide06.Location = New System.Drawing.Point(334, 149)
+        Me.btnSlide06.Name = "btnSlide06"
+        Me.btnSlide06.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide06.TabIndex = 67
+        Me.btnSlide06.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide06, "Choose slide 6 (key 6)")
+        Me.btnSlide06.UseVisualStyleBackColor = True
         '
         'slide07
         '
@@ -891,15 +891,15 @@ Partial Class DravoVikSettings
         Me.slide07.Size = New System.Drawing.Size(320, 20)
         Me.slide07.TabIndex = 68
         '
-        'Button15
+        'btnSlide07
         '
-        Me.Button15.Location = New System.Drawing.Point(334, 177)
-        Me.Button15.Name = "Button15"
-        Me.Button15.Size = New System.Drawing.Size(30, 22)
-        Me.Button15.TabIndex = 69
-        Me.Button15.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button15, "Choose slide 7 (key 7)")
-        Me.Button15.UseVisualStyleBackColor = True
+        Me.btnSlide07.Location = New System.Drawing.Point(334, 177)
+        Me.btnSlide07.Name = "btnSlide07"
+        Me.btnSlide07.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide07.TabIndex = 69
+        Me.btnSlide07.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide07, "Choose slide 7 (key 7)")
+        Me.btnSlide07.UseVisualStyleBackColor = True
         '
         'slide08
         '
@@ -908,15 +908,15 @@ Partial Class DravoVikSettings
         Me.slide08.Size = New System.Drawing.Size(320, 20)
         Me.slide08.TabIndex = 70
         '
-        'Button14
+        'btnSlide08
         '
-        Me.Button14.Location = New System.Drawing.Point(334, 205)
-        Me.Button14.Name = "Button14"
-        Me.Button14.Size = New System.Drawing.Size(30, 22)
-        Me.Button14.TabIndex = 71
-        Me.Button14.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button14, "Choose slide 8 (key 8)")
-        Me.Button14.UseVisualStyleBackColor = True
+        Me.btnSlide08.Location = New System.Drawing.Point(334, 205)
+        Me.btnSlide08.Name = "btnSlide08"
+        Me.btnSlide08.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide08.TabIndex = 71
+        Me.btnSlide08.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide08, "Choose slide 8 (key 8)")
+        Me.btnSlide08.UseVisualStyleBackColor = True
         '
         'slide09
         '
@@ -925,15 +925,15 @@ Partial Class DravoVikSettings
         Me.slide09.Size = New System.Drawing.Size(320, 20)
         Me.slide09.TabIndex = 72
         '
-        'Button13
+        'btnSlide09
         '
-        Me.Button13.Location = New System.Drawing.Point(334, 233)
-        Me.Button13.Name = "Button13"
-        Me.Button13.Size = New System.Drawing.Size(30, 22)
-        Me.Button13.TabIndex = 73
-        Me.Button13.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button13, "Choose slide 9 (key 9)")
-        Me.Button13.UseVisualStyleBackColor = True
+        Me.btnSlide09.Location = New System.Drawing.Point(334, 233)
+        Me.btnSlide09.Name = "btnSlide09"
+        Me.btnSlide09.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide09.TabIndex = 73
+        Me.btnSlide09.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide09, "Choose slide 9 (key 9)")
+        Me.btnSlide09.UseVisualStyleBackColor = True
         '
         'slide10
         '
@@ -942,15 +942,15 @@ Partial Class DravoVikSettings
         Me.slide10.Size = New System.Drawing.Size(320, 20)
         Me.slide10.TabIndex = 74
         '
-        'Button12
+        'btnSlide10
         '
-        Me.Button12.Location = New System.Drawing.Point(334, 261)
-        Me.Button12.Name = "Button12"
-        Me.Button12.Size = New System.Drawing.Size(30, 22)
-        Me.Button12.TabIndex = 75
-        Me.Button12.Text = "..."
-        Me.ToolTip2.SetToolTip(Me.Button12, "Choose slide 10 (key 0)")
-        Me.Button12.UseVisualStyleBackColor = True
+        Me.btnSlide10.Location = New System.Drawing.Point(334, 261)
+        Me.btnSlide10.Name = "btnSlide10"
+        Me.btnSlide10.Size = New System.Drawing.Size(30, 22)
+        Me.btnSlide10.TabIndex = 75
+        Me.btnSlide10.Text = "..."
+        Me.ToolTip2.SetToolTip(Me.btnSlide10, "Choose slide 10 (key 0)")
+        Me.btnSlide10.UseVisualStyleBackColor = True
         '
         'btnOK
         '

@@ -18,7 +18,7 @@ Public Class DravoVikSettings
         sndButtons = New Button() {setSnd01, setSnd02, setSnd03, SetSnd04, SetSnd05, SetSnd06, SetSnd07, SetSnd08, SetSnd09, SetSnd10}
         playButtons = New Button() {Play01, Play02, Play03, Play04, Play05, Play06, Play07, Play08, Play09, Play10}
         slideFiles = New TextBox() {slide01, slide02, slide03, slide04, slide05, slide06, slide07, slide08, slide09, slide10}
-        slideButtons = New Button() {Button21, Button20, Button19, Button18, Button17, Button16, Button15, Button14, Button13, Button12}
+        slideButtons = New Button() {btnSlide01, btnSlide02, btnSlide03, btnSlide04, btnSlide05, btnSlide06, btnSlide07, btnSlide08, btnSlide09, btnSlide10}
     End Sub
 
     Private Function GetDefault(ByVal name As String, ByVal defaultValue As Object) As Object
@@ -39,7 +39,7 @@ Public Class DravoVikSettings
         bOutOpacity.Value = GetDefault("BlackOutOpacity", 100)
         highlightOpacity.Value = GetDefault("HighlightOpacity", 50)
         lineOpacity.Value = GetDefault("LineOpacity", 100)
-        ComboBox2.SelectedItem = GetDefault("LineWeight", 3).ToString
+        cmbLineWeight.SelectedItem = GetDefault("LineWeight", 3).ToString
         txtWatermark01.Text = GetDefault("Watermark01", "")
 
         chkUseHotKey.Checked = CBool(GetRegValue("USE_HK", "False"))
@@ -81,7 +81,7 @@ Public Class DravoVikSettings
         BrowseFile(txtWatermark01, "PNG File (*.png)|*.png")
     End Sub
 
-    Private Sub SlideButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button12.Click, Button13.Click, Button14.Click, Button15.Click, Button16.Click, Button17.Click, Button18.Click, Button19.Click, Button20.Click, Button21.Click
+    Private Sub SlideButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSlide01.Click, btnSlide02.Click, btnSlide03.Click, btnSlide04.Click, btnSlide05.Click, btnSlide06.Click, btnSlide07.Click, btnSlide08.Click, btnSlide09.Click, btnSlide10.Click
         BrowseFile(slideFiles(Array.IndexOf(slideButtons, sender)), "Image Files (*.png;*.jpg;*.bmp;*.gif)|*.png;*.jpg;*.bmp;*.gif")
     End Sub
 
@@ -97,7 +97,7 @@ Public Class DravoVikSettings
         My.Computer.Registry.SetValue(DefaultsKey, "BlackOutOpacity", CInt(bOutOpacity.Value))
         My.Computer.Registry.SetValue(DefaultsKey, "HighlightOpacity", CInt(highlightOpacity.Value))
         My.Computer.Registry.SetValue(DefaultsKey, "LineOpacity", CInt(lineOpacity.Value))
-        My.Computer.Registry.SetValue(DefaultsKey, "LineWeight", CInt(ComboBox2.SelectedItem))
+        My.Computer.Registry.SetValue(DefaultsKey, "LineWeight", CInt(cmbLineWeight.SelectedItem))
         My.Computer.Registry.SetValue(DefaultsKey, "Watermark01", txtWatermark01.Text)
 
         My.Computer.Registry.SetValue(MainKey, "USE_HK", chkUseHotKey.Checked.ToString)

@@ -31,7 +31,7 @@ Public Class SettingsTests
                 Assert.Equal(100D, dialog.bOutOpacity.Value)
                 dialog.blackOut.BackColor = Color.Blue
                 dialog.bOutOpacity.Value = 50
-                dialog.ComboBox2.SelectedItem = "8"
+                dialog.cmbLineWeight.SelectedItem = "8"
                 dialog.slide01.Text = "/tmp/slide.png"
                 dialog.chkUseHotKey.Checked = False
                 dialog.btnOK.PerformClick()
@@ -44,7 +44,7 @@ Public Class SettingsTests
             Using reopened As New DravoVikSettings
                 reopened.Show(program)
                 Assert.Equal(50D, reopened.bOutOpacity.Value)
-                Assert.Equal("8", reopened.ComboBox2.SelectedItem)
+                Assert.Equal("8", reopened.cmbLineWeight.SelectedItem)
                 Assert.False(reopened.chkUseHotKey.Checked)
             End Using
         End Using
