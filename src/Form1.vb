@@ -1229,10 +1229,10 @@ Public Class Form1
         ReDim Preserve MyTmpStrArr(UBound(MyTmpStrArr) + 1)
         ' The next number is padded to four digits, so Capture_0007.png is followed by
         ' Capture_0008.png. Values past 9999 simply grow longer.
-        Dim myNum As String = "Capture_" & (j + 1).ToString.PadLeft(4, "0"c) & ".png"
+        Dim myFileName As String = "Capture_" & (j + 1).ToString.PadLeft(4, "0"c) & ".png"
 
         ' The file is written through System.IO, which maps the "\" in the path where needed.
-        Using myFile As FileStream = File.Create(DravoVikPicFolder.FullName & "\" & myNum)
+        Using myFile As FileStream = File.Create(DravoVikPicFolder.FullName & "\" & myFileName)
             myImg.Save(myFile, Imaging.ImageFormat.Png)
         End Using
         myImg.Dispose()
@@ -1243,7 +1243,7 @@ Public Class Form1
 
         Dim g As Graphics
         g = Graphics.FromImage(myBMP)
-        Dim mySB As New SolidBrush(Color.FromArgb(xwhiteOut))
+        Dim mySB As New SolidBrush(Color.FromArgb(WhiteOutColor))
         ' The whole bitmap is filled, and the result goes into history like any other edit.
         g.FillRectangle(mySB, 0, 0, myBMP.Width, myBMP.Height)
         g.Dispose()
@@ -1260,7 +1260,7 @@ Public Class Form1
 
         Dim g As Graphics
         g = Graphics.FromImage(myBMP)
-        Dim mySB As New SolidBrush(Color.FromArgb(xblackOut))
+        Dim mySB As New SolidBrush(Color.FromArgb(BlackOutColor))
         ' Only the dragged rectangle is filled, in the blackout colour and its opacity.
         g.FillRectangle(mySB, GetRectangle(mDownLoc.X, mDownLoc.Y, mUpLoc.X, mUpLoc.Y))
         g.Dispose()

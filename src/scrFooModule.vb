@@ -79,8 +79,8 @@ Module scrFooModule
     Public HLineColor As Integer
     Public VLineColor As Integer
     Public HighlightColor As Integer
-    Public xwhiteOut As Integer
-    Public xblackOut As Integer
+    Public WhiteOutColor As Integer
+    Public BlackOutColor As Integer
 
     ''' <summary>A registry value, or the default where the value or its key is missing.</summary>
     Friend Function ReadValue(ByVal keyName As String, ByVal name As String, ByVal defaultValue As Object) As Object
@@ -125,8 +125,8 @@ Module scrFooModule
         LineColor = ReadColor("LineColor", Color.Red, "LineOpacity", 100)
         HLineColor = ReadColor("HLineColor", Color.Red, "LineOpacity", 100)
         VLineColor = ReadColor("VLineColor", Color.Red, "LineOpacity", 100)
-        xwhiteOut = ReadColor("WhiteOutColor", Color.White, "WhiteOutOpacity", 100)
-        xblackOut = ReadColor("BlackOutColor", Color.Black, "BlackOutOpacity", 100)
+        WhiteOutColor = ReadColor("WhiteOutColor", Color.White, "WhiteOutOpacity", 100)
+        BlackOutColor = ReadColor("BlackOutColor", Color.Black, "BlackOutOpacity", 100)
         HighlightColor = ReadColor("HighlightColor", Color.Yellow, "HighlightOpacity", 50)
         LineWeight = CInt(ReadValue(DefaultsKey, "LineWeight", 3))
 

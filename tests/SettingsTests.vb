@@ -18,7 +18,7 @@ Public Class SettingsTests
             AssertColor(Color.FromArgb(128, Color.Blue), Color.FromArgb(LineColor))
             AssertColor(Color.FromArgb(128, Color.Red), Color.FromArgb(RecColor))
             AssertColor(Color.FromArgb(128, Color.Yellow), Color.FromArgb(HighlightColor))
-            AssertColor(Color.White, Color.FromArgb(xwhiteOut))
+            AssertColor(Color.White, Color.FromArgb(WhiteOutColor))
         End Using
     End Sub
 
@@ -40,7 +40,7 @@ Public Class SettingsTests
             Assert.Equal("False", My.Computer.Registry.GetValue(MainKey, "USE_HK", ""))
             Assert.Equal(8, LineWeight)
             Assert.Equal("/tmp/slide.png", Slides(0))
-            AssertColor(Color.FromArgb(128, Color.Blue), Color.FromArgb(xblackOut))
+            AssertColor(Color.FromArgb(128, Color.Blue), Color.FromArgb(BlackOutColor))
             Using reopened As New DravoVikSettings
                 reopened.Show(program)
                 Assert.Equal(50D, reopened.bOutOpacity.Value)
