@@ -62,9 +62,6 @@ Public Class Form1
     ' specified by Key and Modifiers.
     '
     Public Sub RegisterGlobalHotKey(ByVal hotkey As System.Windows.Forms.Keys, ByVal modifiers As Integer)
-        Dim curThread As System.Threading.Thread = _
-                System.Threading.Thread.CurrentThread
-
         Try
             'Create unique ID
             Dim strAtomName As String
@@ -80,7 +77,7 @@ Public Class Form1
             hotkeyID = atomID
             Dim result As Int16
             ' Map specified hotkey to ID
-            result = RegisterHotKey(MainFormHandle, hotkeyID.ToInt32, CInt(modifiers), hotkey)
+            result = RegisterHotKey(MainFormHandle, hotkeyID.ToInt32, modifiers, hotkey)
             If (result = 0) Then _
                 Throw New System.Exception("Unable to register hotkey. " _
                 & "Error code: " & System.Runtime.InteropServices.Marshal.GetLastWin32Error.ToString)
@@ -495,20 +492,14 @@ Public Class Form1
         Dim g As Graphics
         Dim BmpPt As PointF
 
-
-        Dim myBullet As New Bitmap(10, 10)
-
-
-        myBullet = BulletBmp
-
         g = Graphics.FromImage(myBMP)
         ' The bullet is centred on the point. For example, a 10x10 bullet at (100,100) is drawn
         ' from (95,95).
-        BmpPt = New PointF(xCen - myBullet.Width / 2, yCen - myBullet.Height / 2)
+        BmpPt = New PointF(xCen - BulletBmp.Width / 2, yCen - BulletBmp.Height / 2)
         g.CompositingMode = Drawing2D.CompositingMode.SourceOver
         g.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
 
-        g.DrawImageUnscaled(myBullet, New Point(BmpPt.X, BmpPt.Y))
+        g.DrawImageUnscaled(BulletBmp, New Point(BmpPt.X, BmpPt.Y))
         g.Dispose()
 
         bGround.Image = myBMP
@@ -539,7 +530,6 @@ Public Class Form1
         ' The bubble is a 30-pixel circle centred on the point. The number starts 10 left of and 7
         ' above the centre.
         g.DrawEllipse(p, xCen - 15, yCen - 15, 30, 30)
-        Dim sizef As SizeF = g.MeasureString(BulletNumber.ToString, New Font("Arial", 10, FontStyle.Regular), 2)
         g.DrawString(BulletNumber.ToString, New Font("Arial", 10, FontStyle.Regular), Brushes.Black, xCen - 10, yCen - 7)
         g.Dispose()
         p.Dispose()
@@ -699,14 +689,11 @@ Public Class Form1
 
 
         Dim g As Graphics
-        Dim x As Rectangle
 
         g = Graphics.FromImage(myBMP)
         Dim myColor As Color = Color.FromArgb(RecColor)
         Dim myPen As New Pen(myColor, LineWeight)
         Dim x1 As Integer, y1 As Integer
-
-        x = New Rectangle(0, 0, 1, 1)
 
         ' The corner is the smaller of each coordinate and the size is the absolute difference.
         ' For example, a drag from (200,150) to (120,90) gives a rectangle at (120,90) of size
@@ -729,15 +716,12 @@ Public Class Form1
 
 
         Dim g As Graphics
-        Dim x As Rectangle
 
         g = Graphics.FromImage(myBMP)
         Dim myColor As Color = Color.FromArgb(RecColor)
         Dim myBrush As Brush
         Dim myPen As New Pen(myColor, LineWeight)
         Dim x1 As Integer, y1 As Integer
-
-        x = New Rectangle(0, 0, 1, 1)
 
         x1 = IIf(mDownLoc.X < mUpLoc.X, mDownLoc.X, mUpLoc.X)
         y1 = IIf(mDownLoc.Y < mUpLoc.Y, mDownLoc.Y, mUpLoc.Y)
@@ -1197,15 +1181,6 @@ Public Class Form1
         Dim fullImg As Bitmap = myImg
         myImg = myImg.Clone(New Rectangle(ZoomPt.X, ZoomPt.Y, ZoomWidth, ZoomHeight), Imaging.PixelFormat.Format24bppRgb)
         fullImg.Dispose()
-        Dim ProgramPath As String
-        ProgramPath = Application.ExecutablePath
-
-
-        Dim MyTmpStrArr() As String
-        MyTmpStrArr = ProgramPath.Split(Path.DirectorySeparatorChar)
-
-        ReDim Preserve MyTmpStrArr(UBound(MyTmpStrArr) - 1)
-        di = New DirectoryInfo(Strings.Join(MyTmpStrArr, "\"))
 
         fi = DravoVikPicFolder.GetFiles("Capture_*.png")
         ' GetFiles gives no order here, so the names are sorted by their number (names with the
@@ -1226,7 +1201,6 @@ Public Class Form1
 
         End If
 
-        ReDim Preserve MyTmpStrArr(UBound(MyTmpStrArr) + 1)
         ' The next number is padded to four digits, so Capture_0007.png is followed by
         ' Capture_0008.png. Values past 9999 simply grow longer.
         Dim myFileName As String = "Capture_" & (j + 1).ToString.PadLeft(4, "0"c) & ".png"
@@ -1672,9 +1646,6 @@ Public Class Form1
             Case Windows.Forms.MouseButtons.Left
 
 
-                Dim myC As Control
-
-                myC = bGround
                 If My.Computer.Keyboard.ShiftKeyDown Then
 
                     ' The same snapping rule as OrthoPt, applied to the drag point so the preview
@@ -2142,7 +2113,6 @@ Public Class Form1
                             myPen.Dispose()
 
                         Case currentAction.Blackout, currentAction.Zoom
-                            Dim myColor As Color = Color.Black
                             Dim myBrush As Brush
                             Dim myPen As Pen
                             myBrush = Brushes.Black
@@ -2163,10 +2133,8 @@ Public Class Form1
                         Case currentAction.FilledRectangle
 
                             Dim myColor As Color = Color.FromArgb(RecColor)
-                            Dim myBrush As Brush
                             Dim myPen As Pen
                             myPen = New Pen(myColor, LineWeight)
-                            myBrush = Brushes.AliceBlue
 
                             ' The filled-rectangle preview draws only the outline. The fill
                             ' appears on mouse-up.
