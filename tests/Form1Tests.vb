@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 
-''' <summary>Each job of Form1, worked through the program as a user works it, in the trial.</summary>
+''' <summary>What Form1 does, worked through the program as a user works it, in the trial.</summary>
 Public Class Form1Tests
 
     Private Shared Function Area() As Rectangle
